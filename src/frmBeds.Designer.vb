@@ -39,6 +39,7 @@ Partial Class frmBeds
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Dim configurationAppSettings As System.Configuration.AppSettingsReader = New System.Configuration.AppSettingsReader()
         Me.cboRoom = New System.Windows.Forms.ComboBox()
         Me.DsRooms1 = New Ch4_Unbound.dsRooms()
         Me.lblBedCode = New System.Windows.Forms.Label()
@@ -65,13 +66,13 @@ Partial Class frmBeds
         '
         'cboRoom
         '
-        Me.cboRoom.DataSource = Me.DsRooms1
-        Me.cboRoom.DisplayMember = "Rooms.Room"
+        Me.cboRoom.DataSource = Me.DsRooms1.Rooms
+        Me.cboRoom.DisplayMember = "Room"
         Me.cboRoom.Location = New System.Drawing.Point(80, 16)
         Me.cboRoom.Name = "cboRoom"
         Me.cboRoom.Size = New System.Drawing.Size(96, 21)
         Me.cboRoom.TabIndex = 0
-        Me.cboRoom.ValueMember = "Rooms.Room"
+        Me.cboRoom.ValueMember = "Room"
         '
         'DsRooms1
         '
@@ -116,9 +117,7 @@ Partial Class frmBeds
         '
         'conBedRooms
         '
-        Me.conBedRooms.ConnectionString = "workstation id=devbox.example;packet size=4096;integrated security=SSPI;data source=" & _
-        "devbox.example;attachdbfilename=""C:\Program Files\Microsoft SQL Server\MSSQL\Data\Cot" & _
-        "tages.mdf"";persist security info=False;initial catalog=Cottages"
+        Me.conBedRooms.ConnectionString = CType(configurationAppSettings.GetValue("conBedRooms.ConnectionString", GetType(System.String)), String)
         '
         'SqlSelectCommand2
         '

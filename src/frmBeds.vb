@@ -49,7 +49,7 @@ Public Class frmBeds
 
         'Local Variables
         Dim dr1 As System.Data.DataRow, dr2 As System.Data.DataRow, drItem As System.Data.DataRow
-        ' Holds the Room column value, since ValueMember is Rooms.Room.
+        ' Holds the Room column value, since ValueMember is Room.
         Dim strRoom As String
         Dim strBedCode, strBedType, strMessage As String
 
