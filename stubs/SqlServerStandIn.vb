@@ -116,9 +116,13 @@ Module SqlServerStandIn
                 Using rdrRows As SqliteDataReader = New SqliteCommand(strSql, mconDatabase).ExecuteReader()
                     Dim lngRows As Long = 0
                     If rdrRows.FieldCount > 0 Then
-                        WriteColumns(bwReply, rdrRows)
+                        Dim strTypes(rdrRows.FieldCount - 1) As String
+                        For intColumn As Integer = 0 To strTypes.Length - 1
+                            strTypes(intColumn) = ColumnType(rdrRows, intColumn)
+                        Next
+                        WriteColumns(bwReply, rdrRows, strTypes)
                         Do While rdrRows.Read()
-                            WriteRow(bwReply, rdrRows)
+                            WriteRow(bwReply, rdrRows, strTypes)
                             lngRows += 1
                         Loop
                     Else
@@ -151,13 +155,13 @@ Module SqlServerStandIn
     End Function
 
     'COLMETADATA: each column nullable, as NVARCHAR(4000) with a Latin1 collation, BITN or MONEYN.
-    Private Sub WriteColumns(ByVal bwReply As BinaryWriter, ByVal rdrRows As SqliteDataReader)
+    Private Sub WriteColumns(ByVal bwReply As BinaryWriter, ByVal rdrRows As SqliteDataReader, ByVal strTypes() As String)
         bwReply.Write(CByte(&H81))
         bwReply.Write(CUShort(rdrRows.FieldCount))
         For intColumn As Integer = 0 To rdrRows.FieldCount - 1
             bwReply.Write(0)
             bwReply.Write(CUShort(1))
-            Select Case ColumnType(rdrRows, intColumn)
+            Select Case strTypes(intColumn)
                 Case "BIT" : bwReply.Write(New Byte() {&H68, 1})
                 Case "MONEY" : bwReply.Write(New Byte() {&H6E, 8})
                 Case Else : bwReply.Write(New Byte() {&HE7, &H40, &H1F, 9, 4, &HD0, 0, &H34})
@@ -166,12 +170,12 @@ Module SqlServerStandIn
         Next
     End Sub
 
-    Private Sub WriteRow(ByVal bwReply As BinaryWriter, ByVal rdrRows As SqliteDataReader)
+    Private Sub WriteRow(ByVal bwReply As BinaryWriter, ByVal rdrRows As SqliteDataReader, ByVal strTypes() As String)
         bwReply.Write(CByte(&HD1))
         For intColumn As Integer = 0 To rdrRows.FieldCount - 1
             Dim objValue As Object = rdrRows.GetValue(intColumn)
             Dim blnNull As Boolean = objValue Is DBNull.Value
-            Select Case ColumnType(rdrRows, intColumn)
+            Select Case strTypes(intColumn)
                 Case "BIT"
                     If blnNull Then
                         bwReply.Write(CByte(0))
