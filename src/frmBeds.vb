@@ -83,9 +83,7 @@ Public Class frmBeds
 
         ' The BedsRooms children of a Beds row are all rooms sharing its BedCode, including the
         ' selected room.
-        Dim drChildren() As System.Data.DataRow = dr2.GetChildRows("BedsRooms")
-
-        For Each drItem In drChildren
+        For Each drItem In dr2.GetChildRows("BedsRooms")
             ' strMessage starts as Nothing, which joins as an empty string, so the text begins
             ' with a space: rooms A and B give " A B".
             strMessage = strMessage & " " & drItem.Item("Room")
