@@ -5,6 +5,7 @@
 'on the SQLite database and whose rows come back typed NVARCHAR, BIT or MONEY.
 Module SqlServerStandIn
 
+    Private Const SERVER_NAME As String = "SQL Server stand-in"
     Private mconDatabase As SqliteConnection
 
     Sub Main(ByVal args() As String)
@@ -20,7 +21,7 @@ Module SqlServerStandIn
 
         Dim lsnServer As New TcpListener(IPAddress.Loopback, intPort)
         lsnServer.Start()
-        Console.WriteLine("SQL Server stand-in listening on 127.0.0.1:" & intPort)
+        Console.WriteLine(SERVER_NAME & " listening on 127.0.0.1:" & intPort)
         Do
             Dim thrClient As New Threading.Thread(AddressOf Serve)
             thrClient.IsBackground = True
@@ -90,11 +91,10 @@ Module SqlServerStandIn
     Private Function LoginReply() As Byte()
         Dim msReply As New MemoryStream()
         Dim bwReply As New BinaryWriter(msReply, Encoding.Unicode)
-        Dim strName As String = "SQL Server stand-in"
         bwReply.Write(CByte(&HAD))
-        bwReply.Write(CUShort(1 + 4 + 1 + strName.Length * 2 + 4))
+        bwReply.Write(CUShort(1 + 4 + 1 + SERVER_NAME.Length * 2 + 4))
         bwReply.Write(New Byte() {1, &H74, 0, 0, 4})
-        WriteBVarChar(bwReply, strName)
+        WriteBVarChar(bwReply, SERVER_NAME)
         bwReply.Write(New Byte() {15, 0, 0, 0})
         bwReply.Write(CByte(&HE3))
         bwReply.Write(CUShort(1 + 1 + 16 + 1))
@@ -131,14 +131,13 @@ Module SqlServerStandIn
                     WriteDone(bwReply, &H10, &HC1, lngRows)
                 End Using
             Catch ex As SqliteException
-                Dim strServer As String = "SQL Server stand-in"
                 bwReply.Write(CByte(&HAA))
-                bwReply.Write(CUShort(4 + 1 + 1 + 2 + ex.Message.Length * 2 + 1 + strServer.Length * 2 + 1 + 4))
+                bwReply.Write(CUShort(4 + 1 + 1 + 2 + ex.Message.Length * 2 + 1 + SERVER_NAME.Length * 2 + 1 + 4))
                 bwReply.Write(50000)
                 bwReply.Write(New Byte() {1, 16})
                 bwReply.Write(CUShort(ex.Message.Length))
                 bwReply.Write(Encoding.Unicode.GetBytes(ex.Message))
-                WriteBVarChar(bwReply, strServer)
+                WriteBVarChar(bwReply, SERVER_NAME)
                 WriteBVarChar(bwReply, "")
                 bwReply.Write(1)
                 WriteDone(bwReply, 2, 0, 0)
